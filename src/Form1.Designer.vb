@@ -250,7 +250,7 @@ Partial Class Form1
         Me.LabelA2_2.Name = "LabelA2_2"
         Me.LabelA2_2.Size = New System.Drawing.Size(147, 75)
         Me.LabelA2_2.TabIndex = 26
-        Me.LabelA2_2.Text = "mb-emulator（フォルダ）" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "_b_filelist.php" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "_b_query.php" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "_b_rectat.html" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "download_vpp.php"
+        Me.LabelA2_2.Text = "mb-emulator（フォルダ）" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "_b_filelist.php" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "_b_query.php" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "_b_recstat.html" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "download_vpp.php"
         Me.LabelA2_2.Visible = False
         '
         'Label9

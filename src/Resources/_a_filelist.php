@@ -1,0 +1,1 @@
+<?php // Placeholder for the _a_filelist.php script of the ArecX6 web server: the real script is not part of this source.
