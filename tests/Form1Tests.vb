@@ -52,6 +52,13 @@ Public Class Form1Tests
         Ctl(f, "TextBoxA2_IP").Text = a2ip
     End Sub
 
+    Private Sub AssertFields(f As Form, a1src As String, a1tgt As String, a2tgt As String, a2ip As String)
+        Assert.Equal(a1src, Ctl(f, "TextBoxA1_src").Text)
+        Assert.Equal(a1tgt, Ctl(f, "TextBoxA1_tgt").Text)
+        Assert.Equal(a2tgt, Ctl(f, "TextBoxA2_tgt").Text)
+        Assert.Equal(a2ip, Ctl(f, "TextBoxA2_IP").Text)
+    End Sub
+
     ' Presses the start button; a timer closes the modal message box that ends the run.
     Private Shared Sub PressStart(f As Form)
         Dim closer As New Timer With {.Interval = 200}
@@ -91,10 +98,7 @@ Public Class Form1Tests
 
         Dim f = ShowForm()
 
-        Assert.Equal(src, Ctl(f, "TextBoxA1_src").Text)
-        Assert.Equal(tgt1, Ctl(f, "TextBoxA1_tgt").Text)
-        Assert.Equal(tgt2, Ctl(f, "TextBoxA2_tgt").Text)
-        Assert.Equal("127.0.0.1", Ctl(f, "TextBoxA2_IP").Text)
+        AssertFields(f, src, tgt1, tgt2, "127.0.0.1")
         Assert.StartsWith("Patch4Nico2AreX", Ctl(f, "LabelVersion").Text)
     End Sub
 
@@ -107,10 +111,7 @@ Public Class Form1Tests
 
         Assert.Contains("TextBoxA1_tgt=" & tgt1, File.ReadAllText(statusFile, sjis))
         Dim g = ShowForm()
-        Assert.Equal(src, Ctl(g, "TextBoxA1_src").Text)
-        Assert.Equal(tgt1, Ctl(g, "TextBoxA1_tgt").Text)
-        Assert.Equal(tgt2, Ctl(g, "TextBoxA2_tgt").Text)
-        Assert.Equal("127.0.0.1", Ctl(g, "TextBoxA2_IP").Text)
+        AssertFields(g, src, tgt1, tgt2, "127.0.0.1")
     End Sub
 
     <Fact>
