@@ -9,8 +9,7 @@ Public Class Form1
 
         If IsNothing(s) = False Then
             For i = 0 To s.Length - 1
-                ' A value containing "=" splits into more than two parts, so that line is skipped.
-                Dim ss() As String = s(i).Split("=")
+                Dim ss() As String = s(i).Split({"="c}, 2)
                 If ss.Length = 2 Then
                     ' Only the key is cleaned. The value is used as read.
                     Dim sss As String = trim8(ss(0))
@@ -109,6 +108,9 @@ Public Class Form1
                     error1 = "【エラー】有効なIPアドレスではありません"
                     ipaddress_a2 = ""
                 End If
+            Else
+                error1 = "【エラー】有効なIPアドレスではありません"
+                ipaddress_a2 = ""
             End If
         End If
 

@@ -172,6 +172,7 @@ Public Class Form1Tests
     <InlineData("same target twice")>
     <InlineData("missing second target folder")>
     <InlineData("IP not numbers")>
+    <InlineData("IP with three parts")>
     Public Sub Checks_stop_the_patch(failure As String)
         Dim f = ShowForm()
         Dim a1src = src, a1tgt = tgt1, a2tgt = tgt2, ip = "127.0.0.1"
@@ -186,6 +187,7 @@ Public Class Form1Tests
             Case "same target twice" : a2tgt = tgt1
             Case "missing second target folder" : a2tgt = Path.Combine(work, "none")
             Case "IP not numbers" : ip = "127.0.0.x"
+            Case "IP with three parts" : ip = "127.0.0"
         End Select
         SetFields(f, a1src, a1tgt, a2tgt, ip)
 
