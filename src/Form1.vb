@@ -101,13 +101,8 @@ Public Class Form1
         Dim ipaddress_a2 As String = Trim(TextBoxA2_IP.Text.ToString())
         If ipaddress_a2.Length > 0 Then
             Dim ssss() As String = ipaddress_a2.Split(".")
-            If ssss.Length = 4 Then
-                If IsNumeric(ssss(0)) And IsNumeric(ssss(1)) And IsNumeric(ssss(2)) And IsNumeric(ssss(3)) Then
-                    '数値の場合。新たなチェックはなし
-                Else
-                    error1 = "【エラー】有効なIPアドレスではありません"
-                    ipaddress_a2 = ""
-                End If
+            If ssss.Length = 4 AndAlso IsNumeric(ssss(0)) AndAlso IsNumeric(ssss(1)) AndAlso IsNumeric(ssss(2)) AndAlso IsNumeric(ssss(3)) Then
+                '数値の場合。新たなチェックはなし
             Else
                 error1 = "【エラー】有効なIPアドレスではありません"
                 ipaddress_a2 = ""
