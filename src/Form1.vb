@@ -9,19 +9,19 @@ Public Class Form1
 
         If IsNothing(s) = False Then
             For i = 0 To s.Length - 1
-                Dim ss() As String = s(i).Split({"="c}, 2)
-                If ss.Length = 2 Then
+                Dim key_value() As String = s(i).Split({"="c}, 2)
+                If key_value.Length = 2 Then
                     ' Only the key is cleaned. The value is used as read.
-                    Dim sss As String = trim8(ss(0))
-                    Select Case sss
+                    Dim key As String = trim8(key_value(0))
+                    Select Case key
                         Case "TextBoxA1_src"
-                            TextBoxA1_src.Text = ss(1)
+                            TextBoxA1_src.Text = key_value(1)
                         Case "TextBoxA1_tgt"
-                            TextBoxA1_tgt.Text = ss(1)
+                            TextBoxA1_tgt.Text = key_value(1)
                         Case "TextBoxA2_tgt"
-                            TextBoxA2_tgt.Text = ss(1)
+                            TextBoxA2_tgt.Text = key_value(1)
                         Case "TextBoxA2_IP"
-                            TextBoxA2_IP.Text = ss(1)
+                            TextBoxA2_IP.Text = key_value(1)
                     End Select
                 End If
             Next
@@ -100,8 +100,8 @@ Public Class Form1
         'IPアドレスのチェック
         Dim ipaddress_a2 As String = Trim(TextBoxA2_IP.Text.ToString())
         If ipaddress_a2.Length > 0 Then
-            Dim ssss() As String = ipaddress_a2.Split(".")
-            If ssss.Length = 4 AndAlso IsNumeric(ssss(0)) AndAlso IsNumeric(ssss(1)) AndAlso IsNumeric(ssss(2)) AndAlso IsNumeric(ssss(3)) Then
+            Dim ip_parts() As String = ipaddress_a2.Split(".")
+            If ip_parts.Length = 4 AndAlso IsNumeric(ip_parts(0)) AndAlso IsNumeric(ip_parts(1)) AndAlso IsNumeric(ip_parts(2)) AndAlso IsNumeric(ip_parts(3)) Then
                 '数値の場合。新たなチェックはなし
             Else
                 error1 = "【エラー】有効なIPアドレスではありません"
