@@ -264,11 +264,11 @@ Public Class Form1
     ''' Truncation keeps the first log_size characters.
     ''' </summary>
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
-        If log1 <> log1_dummy Then
+        If log1 <> log1_shown Then
             If log1.Length > log_size Then
                 log1 = log1.Substring(0, log_size)
             End If
-            log1_dummy = log1
+            log1_shown = log1
             TextBoxLog.Text = log1
         End If
 

@@ -4,7 +4,7 @@ Module Module1
 
     'ログ（新しい行が先頭）
     Public log1 As String = ""
-    Public log1_dummy As String = ""
+    Public log1_shown As String = ""
     Public log_size As Integer = 30000
 
     'Form1_Shownで1になる
