@@ -121,23 +121,22 @@ Public Class Form1
             Dim b_query_php() As Byte = My.Resources._b_query
             Dim b_filelist_php() As Byte = My.Resources._b_filelist
 
-            Dim tgt_folder1 As String = Trim(TextBoxA1_src.Text.ToString)
-            Dim tgt_folder2 As String = Trim(TextBoxA1_tgt.Text.ToString)
-            Dim tgt_folder3 As String = Trim(TextBoxA2_tgt.Text.ToString)
+            Dim tgt_folder_a1 As String = Trim(TextBoxA1_tgt.Text.ToString)
+            Dim tgt_folder_a2 As String = Trim(TextBoxA2_tgt.Text.ToString)
 
             '_a_base_calender.htmlの作成
-            str2file(tgt_folder2 & "\_a_base_calender.html", a_base_calender_html, "UTF-8", 1)
+            str2file(tgt_folder_a1 & "\_a_base_calender.html", a_base_calender_html, "UTF-8", 1)
 
             '_a_filelist.phpの作成
-            WriteAllBytes(tgt_folder2 & "\_a_filelist.php", a_filelist_php)
+            WriteAllBytes(tgt_folder_a1 & "\_a_filelist.php", a_filelist_php)
 
             ' Second-unit output needs both an IP and a second target folder. The same test guards
             ' every second-unit step below.
-            If ipaddress_a2.Length > 0 And tgt_folder3.Length > 0 Then
+            If ipaddress_a2.Length > 0 And tgt_folder_a2.Length > 0 Then
                 '_b_recstat.htmlの作成
-                str2file(tgt_folder3 & "\_b_recstat.html", b_recstat_html, "UTF-8", 1)
-                WriteAllBytes(tgt_folder3 & "\_b_query.php", b_query_php)
-                WriteAllBytes(tgt_folder3 & "\_b_filelist.php", b_filelist_php)
+                str2file(tgt_folder_a2 & "\_b_recstat.html", b_recstat_html, "UTF-8", 1)
+                WriteAllBytes(tgt_folder_a2 & "\_b_query.php", b_query_php)
+                WriteAllBytes(tgt_folder_a2 & "\_b_filelist.php", b_filelist_php)
             End If
 
             '1台目へのデータファイル大量コピー
@@ -151,7 +150,7 @@ Public Class Form1
                 '1つずつスキャン
                 For Each fi As System.IO.FileInfo In fis2
                     ' Overwrite is on, so running the patch again replaces earlier output.
-                    System.IO.File.Copy(fi.FullName, tgt_folder2 & "\" & fi.Name, True)
+                    System.IO.File.Copy(fi.FullName, tgt_folder_a1 & "\" & fi.Name, True)
                 Next fi
             Else
                 log1write("【エラー】ArecX6_add_data\A1フォルダが見つかりません")
@@ -161,7 +160,7 @@ Public Class Form1
             End If
 
             '2台目へのデータファイル大量コピー
-            If ipaddress_a2.Length > 0 And tgt_folder3.Length > 0 Then
+            If ipaddress_a2.Length > 0 And tgt_folder_a2.Length > 0 Then
                 If folder_exist("ArecX6_add_data\A2") = 1 Then
                     Dim di As System.IO.DirectoryInfo =
                     New System.IO.DirectoryInfo("ArecX6_add_data\A2")
@@ -171,7 +170,7 @@ Public Class Form1
 
                     '1つずつスキャン
                     For Each fi As System.IO.FileInfo In fis2
-                        System.IO.File.Copy(fi.FullName, tgt_folder3 & "\" & fi.Name, True)
+                        System.IO.File.Copy(fi.FullName, tgt_folder_a2 & "\" & fi.Name, True)
                     Next fi
                 Else
                     log1write("【エラー】ArecX6_add_data\A2フォルダが見つかりません")
@@ -180,10 +179,10 @@ Public Class Form1
             End If
 
             '1台目_mb-emulatorフォルダ作成+データ作成
-            If folder_exist(tgt_folder2 & "\mb-emulator") <= 0 Then
+            If folder_exist(tgt_folder_a1 & "\mb-emulator") <= 0 Then
                 ' The folder is created even when no mb-emulator source data exists, and a missing
                 ' source raises no error.
-                System.IO.Directory.CreateDirectory(tgt_folder2 & "\mb-emulator")
+                System.IO.Directory.CreateDirectory(tgt_folder_a1 & "\mb-emulator")
             End If
             If folder_exist("ArecX6_add_data\A1\mb-emulator") = 1 Then
                 Dim di As System.IO.DirectoryInfo =
@@ -194,14 +193,14 @@ Public Class Form1
 
                 '1つずつスキャン
                 For Each fi As System.IO.FileInfo In fis2
-                    System.IO.File.Copy(fi.FullName, tgt_folder2 & "\mb-emulator\" & fi.Name, True)
+                    System.IO.File.Copy(fi.FullName, tgt_folder_a1 & "\mb-emulator\" & fi.Name, True)
                 Next fi
             End If
 
             '2台目_mb-emulatorフォルダ作成+データ作成
-            If ipaddress_a2.Length > 0 And tgt_folder3.Length > 0 Then
-                If folder_exist(tgt_folder3 & "\mb-emulator") <= 0 Then
-                    System.IO.Directory.CreateDirectory(tgt_folder3 & "\mb-emulator")
+            If ipaddress_a2.Length > 0 And tgt_folder_a2.Length > 0 Then
+                If folder_exist(tgt_folder_a2 & "\mb-emulator") <= 0 Then
+                    System.IO.Directory.CreateDirectory(tgt_folder_a2 & "\mb-emulator")
                 End If
                 If folder_exist("ArecX6_add_data\A2\mb-emulator") = 1 Then
                     Dim di As System.IO.DirectoryInfo =
@@ -212,7 +211,7 @@ Public Class Form1
 
                     '1つずつスキャン
                     For Each fi As System.IO.FileInfo In fis2
-                        System.IO.File.Copy(fi.FullName, tgt_folder3 & "\mb-emulator\" & fi.Name, True)
+                        System.IO.File.Copy(fi.FullName, tgt_folder_a2 & "\mb-emulator\" & fi.Name, True)
                     Next fi
                 End If
             End If
@@ -222,11 +221,11 @@ Public Class Form1
             If ipaddress_a2.Length > 0 Then
                 config1 = ";ArecX6 2台目のIP" & vbCrLf & "ArecX6-2nd = " & TextBoxA2_IP.Text.ToString() & vbCrLf
             End If
-            str2file(tgt_folder2 & "\_a_config.txt", config1, "UTF-8", 1)
+            str2file(tgt_folder_a1 & "\_a_config.txt", config1, "UTF-8", 1)
 
             LabelA1_1.Visible = True
             LabelA1_2.Visible = True
-            If ipaddress_a2.Length > 0 And tgt_folder3.Length > 0 Then
+            If ipaddress_a2.Length > 0 And tgt_folder_a2.Length > 0 Then
                 LabelA2_1.Visible = True
                 LabelA2_2.Visible = True
             End If
